@@ -121,7 +121,7 @@ Public Class CMD
                         ' array is returned.
                         Return {}
                     End If
-                    testProcess.WaitForExitAsync()
+                    testProcess.WaitForExit()
                 Finally
                     ' Undoes both earlier steps, so this process does not stay on scrcpy's console
                     ' ignoring Ctrl+C.

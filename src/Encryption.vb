@@ -40,7 +40,7 @@ Public Module Encryption
         Return AesEncrypt(data, System.Text.Encoding.Default.GetBytes(AesKey))
     End Function
 
-    Private Function AesDecrypt(ByVal data As String) As String
+    Friend Function AesDecrypt(ByVal data As String) As String
         Return AesDecrypt(data, System.Text.Encoding.Default.GetBytes(AesKey))
     End Function
 

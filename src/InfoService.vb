@@ -32,15 +32,15 @@ Public Class InfoService
 
             Dim informacion As New InformationRegistrar() With {
                 .IdentPuesto = GetKitID.GetKITID(),
-                .NroClienteIXREVIO = Various.CODIGO,
+                .NroClienteSIF = Various.CODIGO,
                 .VersionOS = Various.GetOSName(),
                 .VersionInteliSIM = My.Application.Info.Version.ToString(),
             .VersionArancel = GetVersion(systemFolder, "Arancel.ocx"),
-            .VersionIxrevioTrjM = GetVersion(systemFolder, "IxrevioTrjM.ocx"),
+            .VersionSifTrjM = GetVersion(systemFolder, "IxrevioTrjM.ocx"),
             .VersionKSPObj = GetVersion(systemFolder, "KSPObj.dll"),
             .NombreEquipo = Environment.MachineName,
             .FechaUltimaModificacionArancel = GetLastModification(systemFolder, "Arancel.ocx"),
-            .FechaUltimaModificacionIxrevioTrjM = GetLastModification(systemFolder, "IxrevioTrjM.ocx"),
+            .FechaUltimaModificacionSifTrjM = GetLastModification(systemFolder, "IxrevioTrjM.ocx"),
             .FechaUltimaModificacionKSPObj = GetLastModification(systemFolder, "KSPObj.dll")
             }
 

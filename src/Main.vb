@@ -33,7 +33,7 @@ Public Class Main
     Private ReadOnly Property LastConection() As Date
         Get
             Try
-                Return DateTime.Parse(Encryption.AesDecrypt((Regedit.RegGetString(Regedit.APL.INTELISIM, "local", Nothing)), Encoding.UTF8.GetBytes(encryptionKey)))
+                Return DateTime.Parse(Encryption.AesDecrypt((Regedit.RegGetString(Regedit.APL.INTELISIM, "Local", Nothing)), Encoding.UTF8.GetBytes(encryptionKey)))
             Catch ex As Exception
                 Throw New InteliSIMException("Error 724")
             End Try
@@ -45,6 +45,7 @@ Public Class Main
     Public Sub New()
 
         InitializeComponent()
+        AddHandler Application.ThreadException, AddressOf Application_ThreadException
 
         leftBorderBtn = New Panel
         leftBorderBtn.Size = New Size(7, 45)
@@ -61,7 +62,7 @@ Public Class Main
 #Region "Methods"
 
     Private Sub Application_ThreadException(sender As Object, e As Threading.ThreadExceptionEventArgs)
-        Dim log As ILog = LogUtils.Logger(GetType(Main))
+        Dim log As ILogger = LogUtils.Logger(GetType(Main))
         log.LogError(e.Exception, e.ToString())
 
         If (TypeOf (e.Exception) Is InteliSIMException) Then
@@ -314,9 +315,9 @@ Public Class Main
     End Sub
 
     Private Sub btnMinimizeToTray_Click(sender As Object, e As EventArgs) Handles btnMinimizeToTray.Click
-        Me.Visible = False
         'The form will be invisible on screen and ALT+TAB.
         Me.ShowInTaskbar = False
+        Me.Visible = False
         'Show the Notify icon in the notification tray.
         NotifyIcon1.Visible = True
     End Sub

@@ -12,7 +12,7 @@ Public Class TokenService
     Public Shared Async Function RegisterTKNAsync(CuitDesp As String, tkn As String) As Task(Of jsonGenericResponse)
         Dim request As New TokenVirtualRegistrar
         request.TokenCuitHabilitado = CuitDesp
-        request.IdentPuesto = GetKITID()
+        request.IdentPuesto = GetKitID.GetKITID()
         ' Sends both the workstation identifier and the machine name, but no client code, unlike
         ' the query calls.
         request.NombreEquipo = Environment.MachineName
@@ -41,7 +41,7 @@ Public Class TokenService
         request.CUITDespachante = CuitDesp
         request.Cliente = CODIGO
         ' Unlike the virtual query, this query also sends the workstation identifier.
-        request.IdentPuestoUso = GetKITID()
+        request.IdentPuestoUso = GetKitID.GetKITID()
         Dim ResPost As jsonTokenFisicoConsultar = Await WebRequestEncrypted.WSgetAsync(Of TokenFisicoConsultar, jsonTokenFisicoConsultar)(URL_API & "ConsultarTokenFisico", request, 300000)
         Return ResPost
     End Function
@@ -56,7 +56,7 @@ Public Class TokenService
 
     Public Shared Async Function RegisterTKNFisicoAsync(ByVal CuitDesp As String, tkn As String()) As Task(Of jsonGenericResponse)
         ' Read once, so every entry in the batch carries the same workstation identifier.
-        Dim IdentifPuesto As String = GetKITID()
+        Dim IdentifPuesto As String = GetKitID.GetKITID()
         Dim Lista As New List(Of TokenFisicoRegistrar)
         ' A Nothing array throws here, before any request is made.
         For Each tokenValue As String In tkn
@@ -88,7 +88,7 @@ Public Class TokenService
         Dim request As New AFIPRegistrarLogin
         request.CUIT = cuit
         request.Cliente = CODIGO
-        request.IdentPuesto = GetKITID()
+        request.IdentPuesto = GetKitID.GetKITID()
         request.Token = token
         request.Clave = clave
         request.SessionFor = sesionFor
@@ -98,7 +98,7 @@ Public Class TokenService
     Public Async Shared Function GetSessionActivesForKitIDAsync() As Task(Of List(Of jsonSesionesActivas))
         Dim request As New AFIPConsultarLogin
         ' Sends only the workstation identifier, with no tax ID to narrow the sessions returned.
-        request.IdentPuesto = GetKITID()
+        request.IdentPuesto = GetKitID.GetKITID()
         Dim ResPost As List(Of jsonSesionesActivas) = Await WebRequestEncrypted.WSgetAsync(Of AFIPConsultarLogin, List(Of jsonSesionesActivas))(URL_API & "GetSessionForPuesto", request, 300000)
         Return ResPost
     End Function
