@@ -46,12 +46,16 @@ Public Class CMD
                 .RedirectStandardError = True
             End With
             testProcess.Start()
+            ' Standard error is read alongside, and the lines after the first are read and dropped,
+            ' so the command never waits on a full pipe.
+            Dim errRead As Task(Of String) = testProcess.StandardError.ReadToEndAsync()
             If Not plinetoend Then
                 retorno = testProcess.StandardOutput.ReadLine()
+                testProcess.StandardOutput.ReadToEnd()
             Else
                 retorno = testProcess.StandardOutput.ReadToEnd()
             End If
-            err = testProcess.StandardError.ReadToEnd()
+            err = errRead.Result
             testProcess.Close()
         End Using
 

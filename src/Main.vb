@@ -159,6 +159,7 @@ Public Class Main
 
         Catch ex As Exception
             DisableButton()
+            ScreenUtils.ShowCriticalError(ex)
         End Try
 
     End Sub

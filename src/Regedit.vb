@@ -45,7 +45,7 @@ Friend Module Regedit
             Case APL.INTELISIM
                 ' addPath is appended with no separator added, so it must carry its own.
                 ruta = My.Resources.RegInteliSIM + addPath
-                If (create) Then My.Computer.Registry.CurrentUser.CreateSubKey(ruta)
+                If (create) Then My.Computer.Registry.CurrentUser.CreateSubKey(ruta).Close()
                 clave = Registry.CurrentUser.OpenSubKey(ruta, create)
         End Select
 

@@ -17,7 +17,9 @@ Module Various
     ''' RegistryKey.GetValue returns Object.
     ''' </summary>
     Public Function GetOSName() As Object
-        Return Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows NT\\CurrentVersion")?.GetValue("ProductName")
+        Using key As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows NT\\CurrentVersion")
+            Return key?.GetValue("ProductName")
+        End Using
     End Function
     Public threadFiles As System.Threading.Thread
     Public CODIGO As Int32
@@ -61,6 +63,8 @@ Module Various
             Return existentHash.SequenceEqual(expectedHash)
 
         Catch ex As IO.IOException
+            Return False
+        Catch ex As UnauthorizedAccessException
             Return False
         End Try
     End Function

@@ -46,6 +46,14 @@ Public Class HelperTests
         Dim failed As CMDResult = CMD.cmdexecute("echo falla 1>&2")
         Assert.Equal(CMDResult.Resultado.ERR, failed.Result)
         Assert.Equal("falla" & vbLf, failed.Mesage)
+
+        ' More output than a pipe holds, on either stream, must not block the command.
+        Dim longOutput = Task.Run(Function() CMD.cmdexecute("seq 100000"))
+        Assert.True(longOutput.Wait(20000))
+        Assert.Equal("1", longOutput.Result.Mesage)
+        Dim longError = Task.Run(Function() CMD.cmdexecute("seq 100000 1>&2; echo fin", True))
+        Assert.True(longError.Wait(20000))
+        Assert.Equal("fin" & vbLf, longError.Result.Mesage)
     End Sub
 
     <Fact>
