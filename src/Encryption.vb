@@ -11,8 +11,8 @@ Imports Newtonsoft.Json
 Public Module Encryption
 
     ''' <summary>
-    ''' Encoding.Default is UTF-8 on .NET 7, so this text must encode to exactly AesKeySize bytes.
-    ''' Otherwise every call throws ArgumentException.
+    ''' Encoding.Default is the system's code page (UTF-8 under Mono), so this text must encode to
+    ''' exactly AesKeySize bytes. Otherwise every call throws ArgumentException.
     ''' </summary>
     Private ReadOnly AesKey As String = "YOUR-16-CHAR-KEY"
 
@@ -73,9 +73,9 @@ Public Module Encryption
 
             Dim iv As Byte() = aesAlg.IV
 
-            Using encryptos As ICryptoTransform = aesAlg.CreateEncryptor(aesAlg.Key, iv)
+            Using encryptor As ICryptoTransform = aesAlg.CreateEncryptor(aesAlg.Key, iv)
                 Using ms As MemoryStream = New MemoryStream()
-                    Using csStream As CryptoStream = New CryptoStream(ms, encryptos, CryptoStreamMode.Write)
+                    Using csStream As CryptoStream = New CryptoStream(ms, encryptor, CryptoStreamMode.Write)
                         Using bwWriter As BinaryWriter = New BinaryWriter(csStream)
                             ' This writes straight to ms and bypasses the encryptor, so the IV
                             ' comes out in the clear before any ciphertext bytes.
