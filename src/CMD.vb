@@ -36,8 +36,8 @@ Public Class CMD
         Dim psal As New CMDResult
         Dim retorno As String
         Dim err As String
-        Using testProcess As New Process
-            With testProcess.StartInfo
+        Using cmdProcess As New Process
+            With cmdProcess.StartInfo
                 .FileName = "cmd.exe"
                 .Arguments = "/c " & pArgument
                 .CreateNoWindow = True
@@ -45,18 +45,18 @@ Public Class CMD
                 .RedirectStandardOutput = True
                 .RedirectStandardError = True
             End With
-            testProcess.Start()
+            cmdProcess.Start()
             ' Standard error is read alongside, and the lines after the first are read and dropped,
             ' so the command never waits on a full pipe.
-            Dim errRead As Task(Of String) = testProcess.StandardError.ReadToEndAsync()
+            Dim errRead As Task(Of String) = cmdProcess.StandardError.ReadToEndAsync()
             If Not plinetoend Then
-                retorno = testProcess.StandardOutput.ReadLine()
-                testProcess.StandardOutput.ReadToEnd()
+                retorno = cmdProcess.StandardOutput.ReadLine()
+                cmdProcess.StandardOutput.ReadToEnd()
             Else
-                retorno = testProcess.StandardOutput.ReadToEnd()
+                retorno = cmdProcess.StandardOutput.ReadToEnd()
             End If
             err = errRead.Result
-            testProcess.Close()
+            cmdProcess.Close()
         End Using
 
         ' Standard output wins when both streams have text. With neither, Result stays OK (the
@@ -82,8 +82,8 @@ Public Class CMD
 
         Dim psalidammp As String = $"{My.Computer.FileSystem.SpecialDirectories.Temp}\tkn_{Date.Now.ToString("yyMMddTHHmmss")}.mp4"
 
-        Using testProcess As New Process
-            With testProcess.StartInfo
+        Using scrcpyProcess As New Process
+            With scrcpyProcess.StartInfo
                 .FileName = $"""{My.Computer.FileSystem.SpecialDirectories.Temp}\scrcpy.exe"""
                 ' Caps the size at 1024 px, the bitrate at 2 Mbit/s and the rate at 15 fps.
                 ' Records to the mp4 without opening a mirror window.
@@ -95,7 +95,7 @@ Public Class CMD
                 .Verb = "runas"
             End With
 
-            testProcess.Start()
+            scrcpyProcess.Start()
             Dim sw As New Stopwatch
             sw.Start()
             ' Checks every 500 ms for the recording file. After 10 s, scrcpy is killed and its
@@ -106,7 +106,7 @@ Public Class CMD
                     For Each psp As Process In Process.GetProcessesByName("scrcpy")
                         psp.Kill()
                     Next
-                    Dim errsal As String = testProcess.StandardOutput.ReadToEnd().Replace(vbCrLf, " ")
+                    Dim errsal As String = scrcpyProcess.StandardOutput.ReadToEnd().Replace(vbCrLf, " ")
                     Throw New ApplicationException($"No se pudo generar el archivo con la imagen ({errsal})")
                 End If
             End While
@@ -115,7 +115,7 @@ Public Class CMD
             Thread.Sleep(2000)
             ' Stops scrcpy with Ctrl+C instead of Kill so it can finish writing the mp4. This
             ' process joins scrcpy's console to send it.
-            If AttachConsole(testProcess.Id) Then
+            If AttachConsole(scrcpyProcess.Id) Then
                 ' Group 0 sends Ctrl+C to every process on the attached console, this one
                 ' included, so it is ignored here.
                 SetConsoleCtrlHandler(Nothing, True)
@@ -125,7 +125,7 @@ Public Class CMD
                         ' array is returned.
                         Return {}
                     End If
-                    testProcess.WaitForExit()
+                    scrcpyProcess.WaitForExit()
                 Finally
                     ' Undoes both earlier steps, so this process does not stay on scrcpy's console
                     ' ignoring Ctrl+C.
@@ -133,7 +133,7 @@ Public Class CMD
                     SetConsoleCtrlHandler(Nothing, False)
                 End Try
             End If
-            testProcess.Close()
+            scrcpyProcess.Close()
         End Using
 
         If File.Exists(psalidammp) Then
