@@ -65,7 +65,7 @@ Public Class Main
         Dim log As ILogger = LogUtils.Logger(GetType(Main))
         log.LogError(e.Exception, e.ToString())
 
-        If (TypeOf (e.Exception) Is InteliSIMException) Then
+        If TypeOf e.Exception Is InteliSIMException Then
             ScreenUtils.ShowMessageInfo(e.Exception.Message)
         Else
             ScreenUtils.ShowCriticalError(e.Exception)
@@ -257,7 +257,7 @@ Public Class Main
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
 
         If ScreenUtils.ShowMessageQuestion("Está seguro que desea salir de la aplicación?") = MsgBoxResult.Yes Then
-            Application.[Exit]()
+            Application.Exit()
             End
         End If
 
@@ -282,7 +282,7 @@ Public Class Main
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
 
         If ScreenUtils.ShowMessageQuestion("Está seguro que desea salir de la aplicación?") = MsgBoxResult.Yes Then
-            Application.[Exit]()
+            Application.Exit()
             End
         End If
 
