@@ -44,7 +44,7 @@ Public Class InfoService
             .FechaUltimaModificacionKSPObj = GetLastModification(systemFolder, "KSPObj.dll")
             }
 
-            Dim response As jsonGenericResponse = Await WebRequestEncrypted.WSpostJsonAsync(Of InformationRegistrar, jsonGenericResponse)(URL_API + "RegisterInfo", informacion, 300000)
+            Await WebRequestEncrypted.WSpostJsonAsync(Of InformationRegistrar, jsonGenericResponse)(URL_API + "RegisterInfo", informacion, 300000)
 
         Catch
 
