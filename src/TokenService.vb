@@ -18,8 +18,7 @@ Public Class TokenService
         request.NombreEquipo = Environment.MachineName
         request.Token = tkn
 
-        Dim ResPost As jsonGenericResponse = Await WebRequestEncrypted.WSpostJsonAsync(Of TokenVirtualRegistrar, jsonGenericResponse)(URL_API & "RegistrarToken", request, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSpostJsonAsync(Of TokenVirtualRegistrar, jsonGenericResponse)(URL_API & "RegistrarToken", request, 300000)
     End Function
 
 
@@ -31,8 +30,7 @@ Public Class TokenService
         request.CUITDespachante = CuitDesp
         request.Cliente = CODIGO
 
-        Dim ResPost As jsonTokenVirtualConsultar = Await WebRequestEncrypted.WSgetAsync(Of TokenVirtualConsultar, jsonTokenVirtualConsultar)(URL_API & "ConsultarToken", request, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSgetAsync(Of TokenVirtualConsultar, jsonTokenVirtualConsultar)(URL_API & "ConsultarToken", request, 300000)
 
     End Function
 
@@ -42,16 +40,14 @@ Public Class TokenService
         request.Cliente = CODIGO
         ' Unlike the virtual query, this query also sends the workstation identifier.
         request.IdentPuestoUso = GetKitID.GetKITID()
-        Dim ResPost As jsonTokenFisicoConsultar = Await WebRequestEncrypted.WSgetAsync(Of TokenFisicoConsultar, jsonTokenFisicoConsultar)(URL_API & "ConsultarTokenFisico", request, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSgetAsync(Of TokenFisicoConsultar, jsonTokenFisicoConsultar)(URL_API & "ConsultarTokenFisico", request, 300000)
     End Function
 
     Public Shared Async Function ConsultarTKNFisicoCantidadAsync(CuitDesp As String) As Task(Of jsonTokenFisicoCantidad)
         Dim request As New TokenFisicoConsultarCantidad
         request.CUITDespachante = CuitDesp
         request.Cliente = CODIGO
-        Dim ResPost As jsonTokenFisicoCantidad = Await WebRequestEncrypted.WSgetAsync(Of TokenFisicoConsultarCantidad, jsonTokenFisicoCantidad)(URL_API & "ConsultarCantidadTokenFisico", request, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSgetAsync(Of TokenFisicoConsultarCantidad, jsonTokenFisicoCantidad)(URL_API & "ConsultarCantidadTokenFisico", request, 300000)
     End Function
 
     Public Shared Async Function RegisterTKNFisicoAsync(ByVal CuitDesp As String, tkn As String()) As Task(Of jsonGenericResponse)
@@ -79,8 +75,7 @@ Public Class TokenService
             End If
         Next
 
-        Dim ResPost As jsonGenericResponse = Await WebRequestEncrypted.WSpostJsonAsync(Of List(Of TokenFisicoRegistrar), jsonGenericResponse)(URL_API & "RegistrarTokenFisico", Lista, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSpostJsonAsync(Of List(Of TokenFisicoRegistrar), jsonGenericResponse)(URL_API & "RegistrarTokenFisico", Lista, 300000)
     End Function
 
 
@@ -92,15 +87,13 @@ Public Class TokenService
         request.Token = token
         request.Clave = clave
         request.SessionFor = sesionFor
-        Dim ResPost As jsonGenericResponse = Await WebRequestEncrypted.WSpostJsonAsync(Of AFIPRegistrarLogin, jsonGenericResponse)(URL_API & "LoginInAFIP", request, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSpostJsonAsync(Of AFIPRegistrarLogin, jsonGenericResponse)(URL_API & "LoginInAFIP", request, 300000)
     End Function
     Public Async Shared Function GetSessionActivesForKitIDAsync() As Task(Of List(Of jsonSesionesActivas))
         Dim request As New AFIPConsultarLogin
         ' Sends only the workstation identifier, with no tax ID to narrow the sessions returned.
         request.IdentPuesto = GetKitID.GetKITID()
-        Dim ResPost As List(Of jsonSesionesActivas) = Await WebRequestEncrypted.WSgetAsync(Of AFIPConsultarLogin, List(Of jsonSesionesActivas))(URL_API & "GetSessionForPuesto", request, 300000)
-        Return ResPost
+        Return Await WebRequestEncrypted.WSgetAsync(Of AFIPConsultarLogin, List(Of jsonSesionesActivas))(URL_API & "GetSessionForPuesto", request, 300000)
     End Function
 
 
